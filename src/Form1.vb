@@ -118,6 +118,8 @@ Public Class Form1
     End Sub
     Private Sub Form1_Load(sender As Object, e As EventArgs) Handles MyBase.Load
         Label12.Text = Version
+        ' Fields, defaults and files use a period as the decimal point, whatever the user's culture.
+        Threading.Thread.CurrentThread.CurrentCulture = Globalization.CultureInfo.InvariantCulture
     End Sub
     Private Sub TextBox17_TextChanged(sender As Object, e As EventArgs)
 
@@ -340,9 +342,8 @@ Public Class Form1
             FileOpen(1, OFID, OpenMode.Input)
             '
             Do While Not EOF(1)
-                ' Input stops at a comma as well as at a line end, so a saved value must contain
-                ' no comma to come back whole.
-                Input(1, InputLine)
+                ' LineInput reads the whole line, so a value with a comma comes back whole.
+                InputLine = LineInput(1)
                 DelimiterPosition = InStr(InputLine, Delimiter)
                 ' A line with no delimiter leaves ObjectID and Value holding the previous line's
                 ' contents.
@@ -591,7 +592,7 @@ Public Class Form1
             PrintLine(1, "$fn=36;")
             ' Chr(34) quotes the value so OpenSCAD reads it as a string.
             PrintLine(1, "PillarType = " & Chr(34) & PillarType & Chr(34) & ";")
-            ' Numbers are joined in the current culture's format, and OpenSCAD accepts only a
+            ' Numbers are joined in the invariant culture set at load, as OpenSCAD accepts only a
             ' period as the decimal point.
             PrintLine(1, "BuildPlateWidth = " & BuildPlateWidth & ";")
             PrintLine(1, "BuildPlateLength = " & BuildPlateLength & ";")
@@ -793,8 +794,8 @@ Public Class Form1
             ThisAngle = Math.Tan(DiagonalBraceAngle / 360.0 * 2 * Pi)
             ThisDisplacement = (NorthSouthDistance - PillarSize) * ThisAngle
             ' This spacing puts the first and last sets EastWestLength apart: 150 / 15 = 10 mm
-            ' with the defaults. With one set the divisor is zero and the Decimal division throws.
-            HorizontalOffset = EastWestLength / (NumberOfPillarSets - 1)
+            ' with the defaults. One set takes EastWestLength as its spacing.
+            HorizontalOffset = EastWestLength / Math.Max(NumberOfPillarSets - 1, 1)
             xoffset = 0      'Initial Offset to leave room for bed puller
             yoffset = PillarSize / 2.0
             '
@@ -905,8 +906,8 @@ Public Class Form1
             End If
             ThisAngle = Math.Tan(DiagonalBraceAngle / 360.0 * 2 * Pi)
             ThisDisplacement = (NorthSouthDistance - PillarSize) * ThisAngle
-            ' Same spacing rule as the assembly fixture, including the zero divisor with one set.
-            HorizontalOffset = EastWestLength / (NumberOfPillarSets - 1)
+            ' Same spacing rule as the assembly fixture, including the spacing for one set.
+            HorizontalOffset = EastWestLength / Math.Max(NumberOfPillarSets - 1, 1)
             xoffset = 0      'Initial Offset to leave room for bed puller
             yoffset = PillarSize / 2.0
             '

@@ -11,7 +11,6 @@ Module Tests
     Dim Work As String
 
     Function Main(args As String()) As Integer
-        Threading.Thread.CurrentThread.CurrentCulture = Globalization.CultureInfo.InvariantCulture
         If args.Length > 0 AndAlso args(0) = "exit" Then
             Click(Open(), "Button2")
             Return 3
@@ -26,6 +25,7 @@ Module Tests
             Work = Path.Combine(Path.GetTempPath(), "piers-" & Guid.NewGuid().ToString("N"))
             Directory.CreateDirectory(Work)
             Answers.Clear() : Presets.Clear() : Messages.Clear()
+            Threading.Thread.CurrentThread.CurrentCulture = Globalization.CultureInfo.InvariantCulture
             Try
                 test()
                 passed += 1
@@ -117,6 +117,12 @@ Module Tests
         Check(set1 = "0 1 1;0 90 0;20 1;0 1 1;0 1 0.5;1.5 18 1;0 19 1;0 90 0;20 1;1.5;;0 1;1.5 1;11.8923 19;10.3923 19;0 1;1.5;;0 19;1.5 19;11.8923 1;10.3923 1", set1)
         Dim starts = String.Join(";", Enumerable.Range(0, 16).Select(Function(i) (i Mod 8) * 25 & " " & 1 + (i \ 8) * 30))
         Check(SetStarts(lines) = starts, SetStarts(lines))
+        ' Where the decimal separator is a comma, the same file is written.
+        Threading.Thread.CurrentThread.CurrentCulture = New Globalization.CultureInfo("de-DE")
+        IO.File.Delete(Path.Combine(Work, "Button1.SCAD"))
+        Presets.Clear()
+        Dim again = Generate(Open(), "Button1")
+        Check(again.Skip(1).SequenceEqual(lines.Skip(1)), String.Join(";", again.Skip(20).Take(2)))
     End Sub
 
     Sub TallerSouthPillarStartsBack()
@@ -139,6 +145,12 @@ Module Tests
         Dim holes = String.Join(";", lines.Where(Function(l) l.Contains("translate") OrElse l.Contains("cylinder")).Select(AddressOf Nums))
         Dim expected = String.Join(";", Enumerable.Range(0, 19).Select(Function(i) $"{5 + 10 * i} 6 0;5.1 1.375;{5 + 10 * i} 24 0;5.1 1.375"))
         Check(holes = expected, holes)
+        ' One set takes the whole East-West length as its spacing.
+        Box(f, "TextBox11").Text = "1"
+        IO.File.Delete(Path.Combine(Work, "Button7.SCAD"))
+        Presets.Clear()
+        holes = String.Join(";", Generate(f, "Button7").Where(Function(l) l.Contains("translate")).Select(AddressOf Nums))
+        Check(holes = "5 6 0;5 24 0;155 6 0;155 24 0", holes)
     End Sub
 
     Sub GenerateHoleMask()
@@ -148,6 +160,11 @@ Module Tests
         Dim holes = String.Join(";", lines.Where(Function(l) l.Contains("translate") OrElse l.Contains("cylinder")).Select(AddressOf Nums))
         Dim expected = String.Join(";", Enumerable.Range(0, 19).Select(Function(i) $"{5 + 10 * i} 6 0;10 1.375"))
         Check(holes = expected, holes)
+        Box(f, "TextBox11").Text = "1"
+        IO.File.Delete(Path.Combine(Work, "Button6.SCAD"))
+        Presets.Clear()
+        holes = String.Join(";", Generate(f, "Button6").Where(Function(l) l.Contains("translate")).Select(AddressOf Nums))
+        Check(holes = "5 6 0;155 6 0", holes)
     End Sub
 
     Sub FieldCheck()
