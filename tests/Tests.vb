@@ -87,6 +87,7 @@ Module Tests
     ' Clicks a generating button with a file name to answer its dialog, and returns the lines written.
     Function Generate(f As Form, button As String) As String()
         Dim file = Path.Combine(Work, button & ".SCAD")
+        IO.File.Delete(file) : Presets.Clear()
         Answers.Enqueue(file)
         Click(f, button)
         Check(Presets.SequenceEqual({"*.SCAD"}) AndAlso Messages.Count = 0, "dialogs: " & String.Join(",", Presets.Concat(Messages)))
@@ -119,8 +120,6 @@ Module Tests
         Check(SetStarts(lines) = starts, SetStarts(lines))
         ' Where the decimal separator is a comma, the same file is written.
         Threading.Thread.CurrentThread.CurrentCulture = New Globalization.CultureInfo("de-DE")
-        IO.File.Delete(Path.Combine(Work, "Button1.SCAD"))
-        Presets.Clear()
         Dim again = Generate(Open(), "Button1")
         Check(again.Skip(1).SequenceEqual(lines.Skip(1)), String.Join(";", again.Skip(20).Take(2)))
     End Sub
@@ -147,8 +146,6 @@ Module Tests
         Check(holes = expected, holes)
         ' One set takes the whole East-West length as its spacing.
         Box(f, "TextBox11").Text = "1"
-        IO.File.Delete(Path.Combine(Work, "Button7.SCAD"))
-        Presets.Clear()
         holes = String.Join(";", Generate(f, "Button7").Where(Function(l) l.Contains("translate")).Select(AddressOf Nums))
         Check(holes = "5 6 0;5 24 0;155 6 0;155 24 0", holes)
     End Sub
@@ -161,8 +158,6 @@ Module Tests
         Dim expected = String.Join(";", Enumerable.Range(0, 19).Select(Function(i) $"{5 + 10 * i} 6 0;10 1.375"))
         Check(holes = expected, holes)
         Box(f, "TextBox11").Text = "1"
-        IO.File.Delete(Path.Combine(Work, "Button6.SCAD"))
-        Presets.Clear()
         holes = String.Join(";", Generate(f, "Button6").Where(Function(l) l.Contains("translate")).Select(AddressOf Nums))
         Check(holes = "5 6 0;155 6 0", holes)
     End Sub
