@@ -516,7 +516,7 @@ Public Class Form1
 
         If IsNumeric(TextBox11.Text) Then
             ' CInt rounds a half to the nearest even integer, so 16.5 becomes 16.
-            NumberOfPillarSets = CInt(CDec(TextBox11.Text))
+            NumberOfPillarSets = CInt(TextBox11.Text)
         Else
             MsgBox("Number of Pillar Sets Is Not numeric")
             ErrorFlag = True
